@@ -535,9 +535,14 @@ Public Class Form1
 
     Private Sub RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Reentrancy guard. open() and W call Application.DoEvents, so this handler can fire again
-        ' before the current I2C sequence has finished.
+        ' before the current I2C sequence has finished. The button checked meanwhile is kept and
+        ' sent when the current sequence ends.
         Static busy As Boolean
-        If busy Then Return
+        Static pending As RadioButton
+        If busy Then
+            If sender.Checked Then pending = sender
+            Return
+        End If
         busy = True
         Try
             Dim rb As RadioButton = sender
@@ -577,12 +582,14 @@ fin:
         Catch ex As Exception
         Finally
             busy = False
+            If pending IsNot Nothing Then sender = pending : pending = Nothing : RadioButton_CheckedChanged(sender, e)
         End Try
     End Sub
 
     Private Sub cbAtten1_SelectedItemChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbAtten.SelectedIndexChanged
-        Static busy As Boolean
-        If busy Then Return
+        ' A change that comes while the last one is still being sent is sent when that one ends.
+        Static busy, again As Boolean
+        If busy Then again = True : Return
         busy = True
         Try
             If cbAtten.SelectedItem Is Nothing Then Exit Sub
@@ -613,12 +620,14 @@ fin:
             MsgBox(ex.ToString)
         Finally
             busy = False
+            If again Then again = False : cbAtten1_SelectedItemChanged(sender, e)
         End Try
     End Sub
 
     Private Sub cbFilter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbFilter.SelectedIndexChanged
-        Static busy As Boolean
-        If busy Then Return
+        ' A change that comes while the last one is still being sent is sent when that one ends.
+        Static busy, again As Boolean
+        If busy Then again = True : Return
         busy = True
         Try
 
@@ -640,6 +649,7 @@ fin:
             MsgBox(ex.ToString)
         Finally
             busy = False
+            If again Then again = False : cbFilter_SelectedIndexChanged(sender, e)
         End Try
     End Sub
 
@@ -664,8 +674,9 @@ fin:
     End Sub
 
     Private Sub HScrollBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HScrollBar1.ValueChanged
-        Static busy As Boolean
-        If busy Then Return
+        ' A change that comes while the last one is still being sent is sent when that one ends.
+        Static busy, again As Boolean
+        If busy Then again = True : Return
         busy = True
         Try
             lblLOTxt(String.Format(us, " {0:0.#### V}", decimal2Voltage(HScrollBar1.Value)))
@@ -693,6 +704,7 @@ fin:
             MsgBox(ex.ToString)
         Finally
             busy = False
+            If again Then again = False : HScrollBar1_ValueChanged(sender, e)
         End Try
     End Sub
 
@@ -708,8 +720,9 @@ fin:
 
 
     Private Sub HScrollBar2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HScrollBar2.ValueChanged
-        Static busy As Boolean
-        If busy Then Return
+        ' A change that comes while the last one is still being sent is sent when that one ends.
+        Static busy, again As Boolean
+        If busy Then again = True : Return
         busy = True
         Try
             lblMixBiasTxt(String.Format(us, " {0:0.#### V}", decimal2Voltage(HScrollBar2.Value)))
@@ -735,6 +748,7 @@ fin:
             MsgBox(ex.ToString)
         Finally
             busy = False
+            If again Then again = False : HScrollBar2_ValueChanged(sender, e)
         End Try
     End Sub
 
