@@ -23,9 +23,6 @@ Public Class Form1
 
     Sub openTxt()
         Dim txtSplt() As String
-        txtSplt = Split(Application.ExecutablePath, "\")
-        txtSplt(txtSplt.Length - 1) = nomTxt
-
         Dim fs As FileStream
         ' The bare name resolves against the current directory. OpenOrCreate leaves an empty file
         ' on first run.
@@ -57,9 +54,6 @@ Public Class Form1
 
     Sub guardaTxt()
         Try
-            Dim txtSplt() As String
-            txtSplt = Split(Application.ExecutablePath, "\")
-            txtSplt(txtSplt.Length - 1) = nomTxt
             ' FileMode.Open does not truncate, so a shorter line leaves old characters after it.
             ' Only the first line is read back. If the file is missing, nothing is saved.
             Dim fs As New FileStream(nomTxt, FileMode.Open, FileAccess.Write)
@@ -77,7 +71,6 @@ Public Class Form1
             ' hOut stays above 0 from a successful open until cerrar clears it, so an open device
             ' is reused.
             If hOut > 0 Then Return True
-            Dim dat As String = ""
             hUSB = I2cNative.openIO()
             If hUSB > 0 Then
 
@@ -121,10 +114,7 @@ Public Class Form1
     End Function
 
     Private Function write(ByVal b() As Byte) As Integer
-        Dim ini As Long = Now.Ticks
-        Dim n As Integer = 0
-        n = W(b)
-        Return n
+        Return W(b)
     End Function
 #Region "Write"
     Private Function writeThread(ByVal b() As Byte) As Integer
@@ -250,7 +240,6 @@ Public Class Form1
 #Region "read"
     Private Function read(ByRef b() As Byte) As Integer
         Dim cRd As New C_Read
-        Dim ini As Long = Now.Ticks
         cRd.Data = b
         readThread(cRd)
         Return cRd.Length
@@ -309,8 +298,6 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         openTxt()
-        Dim valores() As Integer = {2, 4, 8, 16}
-
         Dim n As Integer
         For n = 0 To 30 Step 2
             cbAtten.Items.Add(n.ToString + " dB")
@@ -362,9 +349,7 @@ Public Class Form1
                 msgRed("Couldn't set slave's address.")
             End If
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
-            MsgBox(txt)
+            MsgBox(ex.ToString)
         End Try
 
         Return False
@@ -387,9 +372,7 @@ Public Class Form1
                 End If
             End If
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
-            MsgBox(txt)
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -416,9 +399,7 @@ Public Class Form1
                 msgRed("Could not start I2C.")
             End If
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
-            MsgBox(txt)
+            MsgBox(ex.ToString)
         End Try
 
         Return False
@@ -429,9 +410,7 @@ Public Class Form1
             ' upDwnData allows up to 65535, but CByte throws above 255. The Catch reports it.
             send1Byte(CByte(upDwnData.Value))
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString()
-            Dim txt As String = CadenaError
-            MsgBox(txt)
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -464,9 +443,7 @@ Public Class Form1
                 msgRed("Could not send data to I2C.")
             End If
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
-            MsgBox(txt)
+            MsgBox(ex.ToString)
         End Try
 
         Return False
@@ -494,9 +471,7 @@ Public Class Form1
                 End If
             End If
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
-            MsgBox(txt)
+            MsgBox(ex.ToString)
         End Try
 
         Return False
@@ -524,9 +499,7 @@ Public Class Form1
                 msgRed("Could not send STOP to I2C.")
             End If
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
-            MsgBox(txt)
+            MsgBox(ex.ToString)
         End Try
 
         Return False
@@ -572,9 +545,7 @@ Public Class Form1
             ' Bands 0-7 set one bit of the high byte and bands 8-11 set bits 0-3 of the low byte.
             ' Example: band 3 with 10 dB set gives 8*256 + &H50 = &H0850.
             valL = valL + (&HF0 And val8575)
-            Dim val As Integer = valH * 256 + valL
-
-            val8575 = val
+            val8575 = valH * 256 + valL
             ' False sends the high byte first, as 9, 2, high, low.
             If Not send2Bytes(val8575, False) Then GoTo fin
             stopI2C()
@@ -615,8 +586,6 @@ fin:
             stopI2C()
 fin:
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
             MsgBox(ex.ToString)
         Finally
             busy = False
@@ -638,14 +607,11 @@ fin:
             If Not startI2C() Then GoTo fin
 
             ' The index is sent as the byte: 0 for SSB, 1 for CW.
-            Dim valH As Integer = cbFilter.SelectedIndex
-            If Not send1Byte(valH) Then GoTo fin
+            If Not send1Byte(cbFilter.SelectedIndex) Then GoTo fin
 
             stopI2C()
 fin:
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
             MsgBox(ex.ToString)
         Finally
             busy = False
@@ -699,8 +665,6 @@ fin:
             stopI2C()
 fin:
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
             MsgBox(ex.ToString)
         Finally
             busy = False
@@ -743,8 +707,6 @@ fin:
             stopI2C()
 fin:
         Catch ex As Exception
-            Dim CadenaError As String = ex.ToString
-            Dim txt As String = CadenaError
             MsgBox(ex.ToString)
         Finally
             busy = False
