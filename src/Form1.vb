@@ -405,7 +405,7 @@ Public Class Form1
         Return False
     End Function
 
-    Private Sub btnsend2Bytes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendData.Click
+    Private Sub btnSendData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendData.Click
         Try
             ' upDwnData allows up to 65535, but CByte throws above 255. The Catch reports it.
             send1Byte(CByte(upDwnData.Value))
@@ -557,7 +557,7 @@ fin:
         End Try
     End Sub
 
-    Private Sub cbAtten1_SelectedItemChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbAtten.SelectedIndexChanged
+    Private Sub cbAtten_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbAtten.SelectedIndexChanged
         ' A change that comes while the last one is still being sent is sent when that one ends.
         Static busy, again As Boolean
         If busy Then again = True : Return
@@ -589,7 +589,7 @@ fin:
             MsgBox(ex.ToString)
         Finally
             busy = False
-            If again Then again = False : cbAtten1_SelectedItemChanged(sender, e)
+            If again Then again = False : cbAtten_SelectedIndexChanged(sender, e)
         End Try
     End Sub
 
@@ -654,11 +654,11 @@ fin:
 
             Dim val As Integer = HScrollBar1.Value
             Dim High As Integer = Math.Floor(val / 256)
-            Dim V As Integer = val Mod 256
+            Dim Low As Integer = val Mod 256
             ' The byte swap here cancels the swap that send2Bytes(..., True) makes, so the 12-bit
-            ' value goes out high byte first. Example: 2.5 V gives 2048, so High = 8 and V = 0;
+            ' value goes out high byte first. Example: 2.5 V gives 2048, so High = 8 and Low = 0;
             ' val becomes 8, and the bytes sent are 9, 2, 8, 0.
-            val = V * 256 + High
+            val = Low * 256 + High
 
             If Not send2Bytes(val, True) Then GoTo fin
 
@@ -672,7 +672,7 @@ fin:
         End Try
     End Sub
 
-    Delegate Sub lblMixBiasTxtDel(ByVal lblmixbiastxt As String)
+    Delegate Sub lblMixBiasTxtDel(ByVal txt As String)
     Private Sub lblMixBiasTxt(ByVal txt As String)
         If lblMixerBias.InvokeRequired Then
             Dim d As New lblMixBiasTxtDel(AddressOf lblMixBiasTxt)
@@ -698,9 +698,9 @@ fin:
 
             Dim val As Integer = HScrollBar2.Value
             Dim High As Integer = Math.Floor(val / 256)
-            Dim V As Integer = val Mod 256
+            Dim Low As Integer = val Mod 256
             ' Same swap as the LO handler. The net wire order is high byte then low byte.
-            val = V * 256 + High
+            val = Low * 256 + High
 
             If Not send2Bytes(val, True) Then GoTo fin
 
